@@ -26,4 +26,20 @@ Public Class LibraryTests
         Assert.Equal("", New [Structure]().Format)
     End Sub
 
+    ''' <summary>
+    ''' The example plug-in, called through Search: hits hold the keyword, MaxCount cuts them, ResultCount counts all.
+    ''' </summary>
+    <Fact>
+    Public Sub PluginThroughSearch()
+        Dim Plugin As Search = New FolderSearch
+        Plugin("Folder") = Directory.CreateTempSubdirectory().FullName
+        For Each Name As String In {"a.TXT", "ab.Pdf", "abc", "notes.md"}
+            File.WriteAllText(Path.Combine(Plugin("Folder"), Name), Name)
+        Next
+        Dim Hits = Plugin.Execute("a", "File", 0).Select(Function(H) H.Title & " " & H.Format).Order
+        Assert.Equal({"a.TXT txt", "ab.Pdf pdf", "abc "}, Hits)
+        Assert.Equal(2, Plugin.Execute("a", "File", 2).Length)
+        Assert.Equal(3L, Plugin.ResultCount)
+    End Sub
+
 End Class
