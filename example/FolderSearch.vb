@@ -58,11 +58,11 @@ Public Class FolderSearch
     End Property
 
     Public Function Execute() As [Structure]() Implements Search.Execute
-        Dim Found = Directory.GetFiles(ParameterTable("Folder")).Where(Function(F) Path.GetFileName(F).Contains(KeywordValue)).ToArray
+        Dim Found = New DirectoryInfo(ParameterTable("Folder")).GetFiles().Where(Function(F) F.Name.Contains(KeywordValue)).ToArray
         CountValue = Found.Length
         If MaxCountValue > 0 Then Found = Found.Take(MaxCountValue).ToArray
-        Return Found.Select(Function(F, I) New [Structure] With {.ID = I + 1, .Title = Path.GetFileName(F), .Path = F,
-            .Size = New FileInfo(F).Length, .Date = File.GetLastWriteTime(F), .Category = CategoryValue}).ToArray
+        Return Found.Select(Function(F, I) New [Structure] With {.ID = I + 1, .Title = F.Name, .Path = F.FullName,
+            .Size = F.Length, .Date = F.LastWriteTime, .Category = CategoryValue}).ToArray
     End Function
 
     Public Function Execute(ByVal Keyword As String) As [Structure]() Implements Search.Execute
