@@ -40,6 +40,7 @@ Public Class LibraryTests
         Assert.Equal({"a.TXT txt", "ab.Pdf pdf", "abc "}, Hits)
         Assert.Equal(2, Plugin.Execute("a", "File", 2).Length)
         Assert.Equal(3L, Plugin.ResultCount)
+        Directory.Delete(Plugin("Folder"), True)
     End Sub
 
 End Class
