@@ -22,6 +22,7 @@ Public Class LibraryTests
     Public Sub StructureFormat()
         Assert.Equal("pdf", New [Structure] With {.Path = "/docs/Report.PDF", .Url = "http://x.example/a.html"}.Format)
         Assert.Equal("html", New [Structure] With {.Path = "", .Url = "http://x.example/Page.HTML?id=1"}.Format)
+        Assert.Equal("zip", New [Structure] With {.Url = "http://x.example/setup.zip?v=1.2"}.Format)
         Assert.Equal("", New [Structure] With {.Path = "/docs/readme"}.Format)
         Assert.Equal("", New [Structure]().Format)
     End Sub
