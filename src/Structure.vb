@@ -18,7 +18,7 @@ Public Class [Structure]
             If String.IsNullOrEmpty(R) Then
                 R = ""
             Else
-                If Not String.IsNullOrEmpty(R) AndAlso R.Contains("?") Then R = R.Split("?"c)(0)
+                If R.Contains("?") Then R = R.Split("?"c)(0)
                 R = System.IO.Path.GetExtension(R)
                 If Not String.IsNullOrEmpty(R) AndAlso R.StartsWith(".") Then R = R.Substring(1)
             End If
